@@ -588,8 +588,8 @@ Public Class clsAppType
         'Return the serial number as a formatted string.
         Dim Code1 As String, Code2 As String, retValue As String
 
-        Dim hi As Integer
-        Dim lo As Integer
+        Dim hi As Short
+        Dim lo As Short
 
         hi = HiWord(SN)
 

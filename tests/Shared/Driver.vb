@@ -6,7 +6,8 @@ Imports System.Reflection
 ''' closed after its text is printed; the steps in DRIVE_STEPS, separated by "|", are taken in
 ''' turn: a button's name clicks that button in the newest window that has it (a check box's
 ''' name turns it over), "dump" prints
-''' every window's grid rows, check boxes and text boxes, "files:NAMES" answers a file dialog.
+''' every window's grid rows, check boxes and text boxes, "wait:TEXT" waits until a control or the second cell of a grid row shows TEXT,
+''' "files:NAMES" answers a file dialog.
 ''' </summary>
 Module Driver
 
@@ -55,6 +56,9 @@ Module Driver
                     End If
                 Next
             Next
+        ElseIf [step].StartsWith("wait:") Then
+            If Not forms.Where(Function(f) f.Visible).SelectMany(AddressOf Descendants).Any(Function(c) c.Text.Contains([step].Substring(5)) OrElse
+                    (TypeOf c Is DataGridView AndAlso CType(c, DataGridView).Rows.Cast(Of DataGridViewRow)().Any(Function(r) CStr(r.Cells(1).Value).Contains([step].Substring(5))))) Then Return
         ElseIf [step].StartsWith("files:") Then
             If target Is Nothing OrElse target.GetType().Name <> "DialogForm" Then Return
             Descendants(target).OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = [step].Substring(6)
