@@ -227,6 +227,7 @@ Public Class frmMain
 
         strCustomerNo = txtCustomerNo.Text
         savedFile = txtFilename.Text
+        DownloadedFilesPath = txtDownloadedFilesPath.Text
         ' The settings are saved before downloading, so they persist even if the download fails.
         If (strCustomerNo <> "") And (txtDownloadedFilesPath.Text <> "") And (txtFilename.Text <> "") Then 'calling the functions to save the files 
             INIWrite(sINIpath, "CONFIG", "customerNo", strCustomerNo)

@@ -5,10 +5,10 @@ Public Class AppTypeTests
 
     Private ReadOnly appType As New clsAppType()
 
-    Public Sub New()
+    Public Sub New(stub As StubServer)
         ' The program is written for Hebrew Windows: dates are dd/MM/yyyy.
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("he-IL")
-        appType.webClient.Proxy = New Net.WebProxy("http://127.0.0.1:" & StubServer.Port)
+        appType.webClient.Proxy = New Net.WebProxy("http://127.0.0.1:" & stub.Port)
     End Sub
 
     <Fact>

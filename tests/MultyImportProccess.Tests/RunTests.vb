@@ -4,9 +4,10 @@ Public Class RunTests
     Implements IClassFixture(Of StubServer), IDisposable
 
     Private ReadOnly program As New ProgramRun()
-    Private ReadOnly proxy As New Dictionary(Of String, String) From {{"http_proxy", "http://127.0.0.1:" & StubServer.Port}}
+    Private ReadOnly proxy As Dictionary(Of String, String)
 
-    Public Sub New()
+    Public Sub New(stub As StubServer)
+        proxy = New Dictionary(Of String, String) From {{"http_proxy", "http://127.0.0.1:" & stub.Port}}
         For Each name As String In {"welbenor.exe", "fileconverter.exe"}
             IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, name), IO.Path.Combine(program.Home, name))
         Next

@@ -7,7 +7,8 @@ Imports System.Reflection
 ''' turn: a button's name clicks that button in the newest window that has it (a check box's
 ''' name turns it over), "dump" prints
 ''' every window's grid rows, check boxes and text boxes, "wait:TEXT" waits until a control or the second cell of a grid row shows TEXT,
-''' "files:NAMES" answers a file dialog.
+''' "set:NAME=TEXT" types TEXT into a box, "files:NAMES" answers a file dialog with NAMES and
+''' "folder:PATH" a folder dialog with PATH.
 ''' </summary>
 Module Driver
 
@@ -59,13 +60,22 @@ Module Driver
         ElseIf [step].StartsWith("wait:") Then
             If Not forms.Where(Function(f) f.Visible).SelectMany(AddressOf Descendants).Any(Function(c) c.Text.Contains([step].Substring(5)) OrElse
                     (TypeOf c Is DataGridView AndAlso CType(c, DataGridView).Rows.Cast(Of DataGridViewRow)().Any(Function(r) CStr(r.Cells(1).Value).Contains([step].Substring(5))))) Then Return
+        ElseIf [step].StartsWith("set:") Then
+            Dim pair As String() = [step].Substring(4).Split({"="c}, 2)
+            Dim box As Control = forms.SelectMany(Function(f) f.Controls.Find(pair(0), True)).FirstOrDefault()
+            If box Is Nothing Then Return
+            box.Text = pair(1)
+        ElseIf [step].StartsWith("folder:") Then
+            If target Is Nothing OrElse target.GetType().Name <> "DialogForm" Then Return
+            CType(target.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(target), FolderBrowserDialog).SelectedPath = [step].Substring(7)
+            target.DialogResult = DialogResult.OK
         ElseIf [step].StartsWith("files:") Then
             If target Is Nothing OrElse target.GetType().Name <> "DialogForm" Then Return
             Descendants(target).OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = [step].Substring(6)
             click = Descendants(target).OfType(Of Button)().First(Function(b) b.Text.Contains("Open"))
         Else
             Dim control As Control = forms.Where(Function(f) f.Visible).Select(Function(f) f.Controls.Find([step], True).FirstOrDefault()).FirstOrDefault(Function(c) c IsNot Nothing)
-            If control Is Nothing Then Return
+            If control Is Nothing OrElse Not control.CanSelect Then Return
             If TypeOf control Is CheckBox Then CType(control, CheckBox).Checked = Not CType(control, CheckBox).Checked
             click = TryCast(control, Button)
         End If

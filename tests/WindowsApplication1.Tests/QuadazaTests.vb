@@ -7,8 +7,11 @@ Public Class QuadazaTests
 
     Private ReadOnly client As WelmeviaWelbenorService
 
-    Public Sub New()
-        Global.WindowsApplication1.My.MySettings.Default("WindowsApplication1_Quadaza_QuadazaWebAPIService") = "http://localhost:8731/quadaza"
+    Private ReadOnly url As String
+
+    Public Sub New(stub As StubServer)
+        url = "http://localhost:" & stub.Port & "/quadaza"
+        Global.WindowsApplication1.My.MySettings.Default("WindowsApplication1_Quadaza_QuadazaWebAPIService") = url
         client = New WelmeviaWelbenorService()
     End Sub
 
@@ -94,13 +97,13 @@ Public Class QuadazaTests
 
     <Fact>
     Public Sub Endpoint_ComesFromTheSetting_AndTheLocalhostRuleHolds()
-        Assert.Equal("http://localhost:8731/quadaza", client.Url)
+        Assert.Equal(url, client.Url)
         Assert.True(client.UseDefaultCredentials)
         client.Url = "http://localhost:80/quadaza"
         Assert.False(client.UseDefaultCredentials)
 
         Dim chosen As New WelmeviaWelbenorService() With {.UseDefaultCredentials = True}
-        chosen.Url = "http://127.0.0.1:8731/quadaza"
+        chosen.Url = "http://127.0.0.1:1/quadaza"
         Assert.True(chosen.UseDefaultCredentials)
     End Sub
 
