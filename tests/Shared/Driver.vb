@@ -4,11 +4,11 @@ Imports System.Reflection
 ''' Test helper, run as a child process: starts the program named by DRIVE_PROGRAM through its
 ''' own entry point with this process's arguments, and acts for its user. Each message box is
 ''' closed after its text is printed; the steps in DRIVE_STEPS, separated by "|", are taken in
-''' turn: a button's name clicks that button in the newest window that has it (a check box's
-''' name turns it over), "dump" prints
-''' every window's grid rows, check boxes and text boxes, "wait:TEXT" waits until a control or the second cell of a grid row shows TEXT,
-''' "set:NAME=TEXT" types TEXT into a box, "files:NAMES" answers a file dialog with NAMES and
-''' "folder:PATH" a folder dialog with PATH.
+''' turn: a button's name clicks that button, once it can be clicked, in the newest window that
+''' has it (a check box's name turns it over); "dump" prints every window's grid rows, check
+''' boxes and text boxes; "wait:TEXT" waits until a control or a grid row's second cell shows
+''' TEXT; "set:NAME=TEXT" types TEXT into a box; "files:NAMES" answers a file dialog with NAMES
+''' and "folder:PATH" a folder dialog with PATH.
 ''' </summary>
 Module Driver
 
