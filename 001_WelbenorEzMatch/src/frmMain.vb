@@ -27,7 +27,7 @@ Public Class frmMain
     End Enum
     ''' <summary>
     ''' Writes the records as a Windows-1255 tab-separated file. Returns 0 on success or when there
-    ''' is no data, and -1 (userName) for GENERAL_DB_ERROR.
+    ''' is no data, and -1 (userName) for UNAUTHORIZED, GENERAL_DB_ERROR and any other failure.
     ''' </summary>
     Private Function XmlDownload(ByVal CustomerNo As String, ByVal FILE_NAME As String) As Integer
 
@@ -44,7 +44,7 @@ Public Class frmMain
             Select Case ex.Message
                 Case "-9999 : UNAUTHORIZED"
                     MsgBox("WRONG TOKEN", MsgBoxStyle.Exclamation, "שגיאה")
-                    ret = ServerResult.noData
+                    ret = ServerResult.userName
                 Case "-2 : NO_DATA_FOUND"
                     frmMsgBox.Label1.Text = "לא נמצאו נתונים בשרת ל"
                     frmMsgBox.ShowDialog()
@@ -54,12 +54,15 @@ Public Class frmMain
                     MsgBox("שגיאה בהתחברות לשרת - אנא בדוק סיסמא", MsgBoxStyle.Exclamation, "שגיאה")
                     ret = ServerResult.userName
                 Case Else
-                    ' node is still Nothing whenever the call threw, so every unmatched error is
-                    ' treated as no data.
-                    If InStr(ex.Message, "The request failed with an empty response.", CompareMethod.Binary) <> 0 Or node Is Nothing Then
+                    ' Only an empty response means no data; any other error is shown and returned
+                    ' as a failure.
+                    If InStr(ex.Message, "The request failed with an empty response.", CompareMethod.Binary) <> 0 Then
                         frmMsgBox.Label1.Text = "לא נמצאו נתונים בשרת"
                         frmMsgBox.ShowDialog()
                         ret = ServerResult.noData
+                    Else
+                        MsgBox(ex.Message, MsgBoxStyle.Exclamation, "שגיאה")
+                        ret = ServerResult.userName
                     End If
 
             End Select
@@ -118,7 +121,11 @@ Public Class frmMain
         Dim ind As Integer = 0
         'go over the xml
         For Each sub_node As XmlElement In node.ChildNodes
+            ' Cleared for each record, so a field that the record lacks stays empty.
+            ReDim InnerNodeArray(maxRows - 1)
             For Each end_node As XmlElement In sub_node.ChildNodes
+                ' A field that the widest record lacks has no column, so it is left out.
+                If getNodeArrayNamesIndex(end_node.Name) = -1 Then Continue For
                 If IsNothing(end_node.LastChild) Then
                     ' Values are placed by field name, so records with fewer or reordered fields
                     ' still line up under the headers.
@@ -146,7 +153,7 @@ Public Class frmMain
 
     End Function
     ''' <summary>
-    ''' If no name matches, this returns 0, because the function ends without a Return.
+    ''' If no name matches, this returns -1.
     ''' </summary>
     Public Function getNodeArrayNamesIndex(ByVal nodename As String) As Int16
         For i As Int16 = 0 To UBound(InnerNodeArrayNames)
@@ -154,6 +161,7 @@ Public Class frmMain
                 Return i
             End If
         Next
+        Return -1
     End Function
 
     Private Sub frmMain_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load

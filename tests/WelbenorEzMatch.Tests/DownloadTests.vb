@@ -30,7 +30,8 @@ Public Class DownloadTests
         "MatchDate" & vbTab & "Amount" & vbTab & "Description" & vbTab & "Reference" & vbCrLf &
         "30/11/2026" & vbTab & "150.25" & vbTab & "העברה בנקאית" & vbTab & vbCrLf &
         "01/12/2026" & vbTab & "80" & vbTab & "שיק" & vbTab & "7731" & vbCrLf &
-        "02/12/2026" & vbTab & "12" & vbTab & "מזומן" & vbTab & "7740" & vbCrLf
+        "02/12/2026" & vbTab & "12" & vbTab & "מזומן" & vbTab & "7740" & vbCrLf &
+        "03/12/2026" & vbTab & "5" & vbTab & "עמלה" & vbTab & vbCrLf
 
     <Fact>
     Public Sub SaveAndImport_WritesTheRecords_AndTheSettingsComeBackAtTheNextStart()
@@ -54,8 +55,8 @@ Public Class DownloadTests
 
     <Theory>
     <InlineData("5555", "wait:לא נמצאו נתונים בשרת ל", "message: פעולה הסתיימה", "EMPTY")>
-    <InlineData("abc", "wait:לא נמצאו נתונים בשרת", "message: פעולה הסתיימה", "EMPTY")>
-    <InlineData("9999", "", "message: WRONG TOKEN", "EMPTY")>
+    <InlineData("77", "", "message: Server was unable to process request.", Nothing)>
+    <InlineData("9999", "", "message: WRONG TOKEN", Nothing)>
     <InlineData("13", "", "message: שגיאה בהתחברות לשרת - אנא בדוק סיסמא", Nothing)>
     Public Sub SaveAndImport_AnswersEachServerFailure(customer As String, wait As String, message As String, file As String)
         Dim output As String = program.Run("WelbenorEzMatch.exe", "", Typed(customer) & "|" & wait & "|btnCancel")
