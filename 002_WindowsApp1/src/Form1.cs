@@ -99,9 +99,12 @@ namespace WindowsApp1
 
                 // The temporary copy sits beside the archive under the source folder's name. For
                 // example, target "D:\bk\x.zip" and source "C:\data" give "D:\bk\data", which is
-                // later deleted recursively.
+                // later deleted recursively. With the archive beside the source, that path is the
+                // source itself, which is then packed as it is and kept.
                 string backupPath = destPath.Substring(0, destPath.LastIndexOf(@"\")) + tmp;
-                DirectoryCopy(srcPath, backupPath, true);
+                bool copied = !string.Equals(backupPath.TrimEnd('\\'), srcPath.TrimEnd('\\'), StringComparison.OrdinalIgnoreCase);
+                if (copied)
+                    DirectoryCopy(srcPath, backupPath, true);
                 try
                 {
                     // Packs the copy, not the live source, with the base folder name included.
@@ -117,7 +120,8 @@ namespace WindowsApp1
                     ProjectData.ClearProjectError();
                 }
 
-                Directory.Delete(backupPath, true);
+                if (copied)
+                    Directory.Delete(backupPath, true);
                 ProjectData.EndApp();
             }
             catch (Exception ex)
@@ -131,8 +135,8 @@ namespace WindowsApp1
         }
 
         /// <summary>
-        /// Recursively copies a folder, overwriting existing files. Any exception ends the copy
-        /// silently, so a partial copy can go on to be zipped.
+        /// Recursively copies a folder, overwriting existing files. Any exception ends the copy and
+        /// is passed on, so a partial copy is not zipped.
         /// </summary>
         private static void DirectoryCopy(string sourceDirName, string destDirName, bool copySubDirs)
         {
@@ -167,6 +171,7 @@ namespace WindowsApp1
                 ProjectData.SetProjectError(ex);
                 var ex1 = ex;
                 ProjectData.ClearProjectError();
+                throw;
             }
         }
 
@@ -188,8 +193,8 @@ namespace WindowsApp1
                     foreach (var file in files)
                     {
                         // The entry name is the path relative to the source folder. The +1 skips
-                        // the separator after the full path.
-                        string entryName = file.FullName.Substring(sourceDirectoryName.Length + 1);
+                        // the separator after the full path, less any separator that it ends with.
+                        string entryName = file.FullName.Substring(sourceDirectoryName.TrimEnd(Path.DirectorySeparatorChar, Path.AltDirectorySeparatorChar).Length + 1);
                         var entry = archive.CreateEntry(entryName);
                         entry.LastWriteTime = file.LastWriteTime;
                         using (var stream = File.OpenRead(file.FullName))

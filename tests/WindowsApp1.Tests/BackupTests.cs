@@ -48,10 +48,12 @@ namespace WindowsApp1
             }
         }
 
-        [Fact]
-        public void Backup_ZipsTheCopyWithItsFolderName_RemovesTheCopy_AndEnds()
+        [Theory]
+        [InlineData("bk")]
+        [InlineData("")] // the target beside the source: the copy would be the source itself
+        public void Backup_ZipsTheCopyWithItsFolderName_RemovesTheCopy_AndEnds(string folder)
         {
-            string target = Path.Combine(_root, "bk", "out");
+            string target = Path.Combine(_root, folder, "out");
             Run("WindowsApp1.exe", $"x,{Win(_source)},{Win(target)}");
 
             using (var zip = ZipFile.Open(target + ".zip", ZipArchiveMode.Read, Encoding.GetEncoding(862)))
@@ -59,7 +61,8 @@ namespace WindowsApp1
                 var names = zip.Entries.Select(e => e.FullName.Replace('\\', '/')).OrderBy(n => n).ToArray();
                 Assert.Equal(new[] { "src/sub/קובץ.txt", "src/top.txt" }, names);
             }
-            Assert.False(Directory.Exists(Path.Combine(_root, "bk", "src")));
+            Assert.Equal(folder == "", Directory.Exists(Path.Combine(_root, folder, "src")));
+            Assert.True(File.Exists(Path.Combine(_source, "sub", "קובץ.txt")));
         }
 
         [Theory]
