@@ -3,14 +3,14 @@ Imports System.IO
 Public Class FormMain
 
     ''' <summary>
-    ''' arg(0) is the program path, so the mode comes from arg(1). With no argument, arg(1) raises
-    ''' an IndexOutOfRangeException.
+    ''' arg(0) is the program path, so the mode comes from arg(1). With no argument, the form just
+    ''' opens.
     ''' </summary>
     Private Sub FormMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         Dim arg As String()
         arg = Environment.GetCommandLineArgs
 
-        Select Case arg(1)
+        Select Case If(arg.Length > 1, arg(1), "")
             Case "setting"
                 FormSetting.Show()
             Case "run"
@@ -46,9 +46,9 @@ Public Class FormMain
                         Application.DoEvents()
                         Dim lineProg As String()
                         lineProg = {My.Computer.FileSystem.SpecialDirectories.ProgramFiles & "\WelmeviaCashFlow\welbenorImportProccess.exe 0 1 ImportProccess btnImportsExcelImport 000917BE " & celtash.Split(";")(1) & " @" & celtash.Split(";")(0)}
-                        ' With Wait set to False, Shell returns without waiting for the import to
-                        ' finish.
-                        Shell(lineProg(0), , False)
+                        ' With Wait set to True, Shell returns once the import has finished and
+                        ' written its status.
+                        Shell(lineProg(0), , True)
                         status = _IniSettings.GetString("status_ImportProccess", "err", "")
                         Application.DoEvents()
                     Else
@@ -68,6 +68,7 @@ Public Class FormMain
                 End If
             Next
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "תזרים מזומנים - הודעת מערכת")
         End Try
     End Sub
 

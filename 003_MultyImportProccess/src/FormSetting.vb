@@ -113,9 +113,9 @@ Public Class FormSetting
 
       myIni = New clsIni(iniPath & "MultyImportProccess.ini")
 
-      ' Only fileImport0 to fileImport20 are read, 21 rows at most. It stops at the first empty
-      ' key, so the saved indexes must have no gaps.
-      For i As Integer = 0 To 20
+      ' fileImport0 to fileImport50 are read, as many as the batch runs. It stops at the first
+      ' empty key, so the saved indexes must have no gaps.
+      For i As Integer = 0 To 50
         fileShifufPath = myIni.GetString("ImportProccess", "fileImport" & i.ToString, "")
 
         If fileShifufPath = "" Then Exit For

@@ -40,10 +40,10 @@ Public Class FormStatus
             fillAllGrid()
             Exit Sub
         End If
-        ' args(0) is the executable path, so at least one argument, "setting" or "run", is
-        ' required.
+        ' args(0) is the executable path, so the mode, "setting" or "run", is args(1). Without it
+        ' the form just opens.
         Dim args As String() = Environment.GetCommandLineArgs()
-        Select Case args(1)
+        Select Case If(args.Length > 1, args(1), "")
             Case "setting"
                 Dim frm As New FormSetting
                 frm.Show()
@@ -305,7 +305,8 @@ Public Class FormStatus
             Next
 
         Catch ex As Exception
-            Process.GetProcessesByName("welbenorImportProccess")(0).Kill()
+            Process.GetProcessesByName("welbenorImportProccess").FirstOrDefault()?.Kill()
+            MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "תזרים מזומנים - הודעת מערכת")
         End Try
     End Sub
     Private Sub RunProccess(ByVal filename As String, ByVal args As String)
@@ -327,12 +328,19 @@ Public Class FormStatus
 
             ' Start the process.
             Dim proc As Process = Process.Start(start_info)
+            ' The redirected output is read and dropped, so a child that writes much never waits
+            ' on a full pipe.
+            proc.BeginOutputReadLine()
+            proc.BeginErrorReadLine()
 
             ' Blocks the UI thread until the child exits, so imports run strictly one after
             ' another.
             proc.WaitForExit()
+            proc.Dispose()
 
         Catch ex As Exception
+            ' A process that can't start stops the batch; runProccessImport shows the error.
+            Throw
         End Try
     End Sub
     ''' <summary>
@@ -386,7 +394,7 @@ Public Class FormStatus
 
     Private Sub ButtonEndProssecc_Click(sender As Object, e As EventArgs) Handles ButtonEndProssecc.Click
         For Each CurProccess In Diagnostics.Process.GetProcesses
-            If CurProccess.ProcessName.Contains("welbenorImportProccess.exe") = True Then
+            If CurProccess.ProcessName.Contains("welbenorImportProccess") = True Then
                 CurProccess.Kill()
             End If
         Next
@@ -429,6 +437,8 @@ Public Class FormStatus
                     Return "btnImportsEzMatchImport"
                 Case 14
                     Return "btnImportsNesherImport"
+                Case 15
+                    Return "btnImportsKitaronImport"
             End Select
 
         Catch ex As Exception

@@ -38,16 +38,16 @@ Public Class clsConn
 
     ''' <summary>
     ''' Opens a new connection to CurFilePath on every call. Text starting with SELECT and without
-    ''' INTO fills and returns a DataSet. Anything else runs as a non-query, and the function then
-    ''' returns Nothing.
+    ''' the word INTO fills and returns a DataSet. Anything else runs as a non-query, and the
+    ''' function then returns Nothing.
     ''' </summary>
     Public Function Execute(ByVal SqlCommand As String) As DataSet
         _Conn = New OleDbConnection("Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & _CurFilePath & ";Mode=ReadWrite; Persist Security Info=False;")
         _Conn.Open()
         ds = New DataSet()
-        ' InStr is 1-based, so 1 means the text starts with SELECT. A SELECT ... INTO writes, so
-        ' it takes the non-query path.
-        If InStr(SqlCommand, "SELECT", vbTextCompare) = 1 And InStr(SqlCommand, "INTO", vbTextCompare) = 0 Then
+        ' InStr is 1-based, so 1 means the text starts with SELECT. A SELECT ... INTO (the word,
+        ' not the letters inside a name) writes, so it takes the non-query path.
+        If InStr(SqlCommand, "SELECT", vbTextCompare) = 1 And Not Text.RegularExpressions.Regex.IsMatch(SqlCommand, "\bINTO\b", Text.RegularExpressions.RegexOptions.IgnoreCase) Then
             If IsNothing(transaction) = True Then
                 da = New OleDbDataAdapter(SqlCommand, _Conn)
                 da.Fill(ds)

@@ -59,6 +59,8 @@ Public Class AppTypeTests
         Assert.Equal("1", appType.ChekFilesInHHHFiles_old())
         Assert.False(appType.ChekInterfaceInHHHFiles())
         Assert.Equal(3, NumInterface)
+        ' A SELECT whose text holds "into" inside a name still reads.
+        Assert.Equal(3, New clsConn With {.CurFilePath = path}.Execute("select AppTypeNum as PointOfEntry from HHHFiles").Tables(0).Rows.Count)
         IO.File.Delete(path)
     End Sub
 

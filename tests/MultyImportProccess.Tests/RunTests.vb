@@ -60,10 +60,30 @@ Public Class RunTests
     Public Sub Run_WithTheConverter_FirstMarksTheConverterDone()
         program.WriteIni("fileconverter.ini", "[misc]", "targetFolder=" & program.Home)
         WriteList(True, IO.Path.Combine(program.Home, "none.amrx"))
+        ' A converter that writes more than a pipe holds, on its output and its error stream.
+        IO.File.WriteAllText(IO.Path.Combine(program.Home, "fileconverter.exe"), "#!/bin/sh" & vbLf & "seq 100000; seq 100000 >&2" & vbLf)
 
         Dim output As String = program.Run("MultyImportProccess.exe", "run", "wait:לא נמצא|dump|ButtonOK", proxy)
 
         Assert.Contains("row: ממיר קבצים..; הסתיים בהצלחה" & vbLf & "row: " & program.Home & "/none.amrx;נכשל: קובץ התזרים לא נמצא", output)
+    End Sub
+
+    <Theory>
+    <InlineData("an entry without its flag", "message: Index was outside the bounds of the array.")>
+    <InlineData("no converter", "fileconverter.exe")>
+    Public Sub Run_WhenTheBatchFails_ShowsTheError_AndStops(which As String, message As String)
+        program.WriteIni("fileconverter.ini", "[misc]", "targetFolder=" & program.Home)
+        If which = "no converter" Then
+            IO.File.Delete(IO.Path.Combine(program.Home, "fileconverter.exe"))
+            WriteList(True, FlowFile("types.amrx", 1))
+        Else
+            program.WriteIni("MultyImportProccess.ini", "[ImportProccess]", "fileImport0=" & FlowFile("types.amrx", 1))
+        End If
+
+        Dim output As String = program.Run("MultyImportProccess.exe", "run", "wait:בפעולה|dump|ButtonOK", proxy)
+
+        Assert.Contains(message, output)
+        Assert.EndsWith(";בפעולה...", output.Split(vbLf).Last(Function(line) line.StartsWith("row: ")))
     End Sub
 
     <Fact>
