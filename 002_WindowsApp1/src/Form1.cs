@@ -44,7 +44,9 @@ namespace WindowsApp1
 
         /// <summary>
         /// Runs the whole backup once, on the first tick. The timer is disabled first so a second
-        /// tick cannot start another copy while this one blocks the UI thread.
+        /// tick cannot start another copy while this one runs on the UI thread. The copy handles
+        /// the window's messages after each folder's files, so a click on cancel ends the program
+        /// there. The archive itself is written in one call, which no click interrupts.
         /// </summary>
         private void Timer1_Tick(object sender, EventArgs e)
         {
@@ -156,6 +158,8 @@ namespace WindowsApp1
                     string tempPath = Path.Combine(destDirName, file.Name);
                     file.CopyTo(tempPath, true);
                 }
+
+                Application.DoEvents();
 
                 if (copySubDirs)
                 {
