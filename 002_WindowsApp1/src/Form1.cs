@@ -37,7 +37,6 @@ namespace WindowsApp1
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                var ex2 = ex;
                 ProjectData.ClearProjectError();
             }
         }
@@ -87,23 +86,23 @@ namespace WindowsApp1
                 // Removes any previous archive, because CreateFromDirectory fails when the target
                 // file already exists.
                 File.Delete(destPath);
-                var saveDir = new DirectoryInfo(srcPath).GetFiles("*", SearchOption.AllDirectories);
-                ProgressBar1.Maximum = saveDir.Length;
+                var sourceFiles = new DirectoryInfo(srcPath).GetFiles("*", SearchOption.AllDirectories);
+                ProgressBar1.Maximum = sourceFiles.Length;
                 // Takes the source folder's last name with its leading backslash. If the source
                 // ends in a backslash, that step yields just "\", so the trailing separator is
                 // dropped and the name taken again. For example, "C:\data\" gives "\data".
-                string tmp = srcPath.Substring(srcPath.LastIndexOf(@"\"));
-                if (tmp == @"\")
+                string folderName = srcPath.Substring(srcPath.LastIndexOf(@"\"));
+                if (folderName == @"\")
                 {
-                    string tmp2 = srcPath.Remove(srcPath.Length - 1);
-                    tmp = tmp2.Substring(tmp2.LastIndexOf(@"\"));
+                    string trimmedSrcPath = srcPath.Remove(srcPath.Length - 1);
+                    folderName = trimmedSrcPath.Substring(trimmedSrcPath.LastIndexOf(@"\"));
                 }
 
                 // The temporary copy sits beside the archive under the source folder's name. For
                 // example, target "D:\bk\x.zip" and source "C:\data" give "D:\bk\data", which is
                 // later deleted recursively. With the archive beside the source, that path is the
                 // source itself, which is then packed as it is and kept.
-                string backupPath = destPath.Substring(0, destPath.LastIndexOf(@"\")) + tmp;
+                string backupPath = destPath.Substring(0, destPath.LastIndexOf(@"\")) + folderName;
                 bool copied = !string.Equals(backupPath.TrimEnd('\\'), srcPath.TrimEnd('\\'), StringComparison.OrdinalIgnoreCase);
                 if (copied)
                     DirectoryCopy(srcPath, backupPath, true);
@@ -117,8 +116,7 @@ namespace WindowsApp1
                 catch (Exception ex)
                 {
                     ProjectData.SetProjectError(ex);
-                    var ex1 = ex;
-                    Interaction.MsgBox(ex1.Message, Constants.vbOKOnly, null);
+                    Interaction.MsgBox(ex.Message, Constants.vbOKOnly, null);
                     ProjectData.ClearProjectError();
                 }
 
@@ -129,8 +127,7 @@ namespace WindowsApp1
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                var ex1 = ex;
-                Interaction.MsgBox(ex1.Message, Constants.vbOKOnly, null);
+                Interaction.MsgBox(ex.Message, Constants.vbOKOnly, null);
                 ProjectData.EndApp();
                 ProjectData.ClearProjectError();
             }
@@ -173,7 +170,6 @@ namespace WindowsApp1
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                var ex1 = ex;
                 ProjectData.ClearProjectError();
                 throw;
             }
@@ -220,8 +216,7 @@ namespace WindowsApp1
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                var ex1 = ex;
-                Interaction.MsgBox(ex1.Message, Constants.vbOKOnly, null);
+                Interaction.MsgBox(ex.Message, Constants.vbOKOnly, null);
                 ProjectData.ClearProjectError();
             }
         }
