@@ -74,7 +74,7 @@ Public Class frmMain
 
                 fileWriter.Write("EMPTY")
                 fileWriter.close()
-                Return 0
+                Return ServerResult.ok
 
 
             End If
@@ -118,7 +118,6 @@ Public Class frmMain
         ' Drops the trailing tab, so "A\tB\t" becomes "A\tB".
         sbTitles.Remove(sbTitles.Length - 1, 1)
         sbTitles.AppendLine()
-        Dim ind As Integer = 0
         'go over the xml
         For Each sub_node As XmlElement In node.ChildNodes
             ' Cleared for each record, so a field that the record lacks stays empty.
@@ -143,13 +142,12 @@ Public Class frmMain
             Next
             sb.Remove(sb.Length - 1, 1)
             sb.AppendLine()
-            ind += 1
         Next
 
         Dim myStreamWriter As New StreamWriter(DownloadedFilesPath + "\" + FILE_NAME + ".txt", false, System.Text.Encoding.GetEncoding(1255))
         myStreamWriter.Write(sbTitles.ToString() + sb.ToString())
         myStreamWriter.Close()
-        Return 0
+        Return ServerResult.ok
 
     End Function
     ''' <summary>
@@ -252,12 +250,9 @@ Public Class frmMain
         End If
 
 
-        Dim user_name As String
         Dim result As Integer = 0
-        Dim i As Integer = 0
 
 
-        user_name = strCustomerNo
         If strCustomerNo = "" Then
             MsgBox("לא קיימים פרטי התחברות", MsgBoxStyle.Exclamation, "שגיאה")
             Exit Sub
@@ -269,7 +264,7 @@ Public Class frmMain
         End If
 
 
-        result = XmlDownload(user_name, savedFile)
+        result = XmlDownload(strCustomerNo, savedFile)
 
         ' The completion message appears only in interactive runs. Any command-line argument ends
         ' the process here.
