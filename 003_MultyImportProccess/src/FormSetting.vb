@@ -40,23 +40,23 @@ Public Class FormSetting
 
   End Sub
 
-  Private Sub Label2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonAdd.Click
+  Private Sub ButtonAdd_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonAdd.Click
 
     Try
 
-      Dim strshadad As String
+      Dim strDfltFolder As String
       myIni = New clsIni(iniPath & "welbenor.ini")
 
-      strshadad = "c:\"
+      strDfltFolder = "c:\"
 
       ' A missing key gives "", which leaves the dialog at its own default folder.
-      strshadad = myIni.GetString("misc", "dfltFolder", "")
+      strDfltFolder = myIni.GetString("misc", "dfltFolder", "")
 
       Dim ofd As New OpenFileDialog
       With ofd
         .Filter = "Amrx Files|*.amrx;"
         .Multiselect = True
-        .InitialDirectory = strshadad
+        .InitialDirectory = strDfltFolder
       End With
 
       If ofd.ShowDialog() = Windows.Forms.DialogResult.OK Then
@@ -64,7 +64,7 @@ Public Class FormSetting
         For Each file As String In ofd.FileNames
           ' True is stored as its text, "True", so new rows start with the ignore-reset-line box
           ' checked.
-          Dim row As String() = New [String]() {file, True}
+          Dim row As String() = New String() {file, True}
           Me.DataGridView1.Rows.Add(row)
         Next
 
@@ -91,7 +91,7 @@ Public Class FormSetting
     End Try
   End Sub
 
-  Private Sub Label3_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonDelete.Click
+  Private Sub ButtonDelete_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonDelete.Click
     DeleteRow()
   End Sub
 
@@ -122,7 +122,7 @@ Public Class FormSetting
 
         Dim FileImport As String = fileShifufPath.Split(";")(0)
         Dim CheckedFile As Boolean = IIf(fileShifufPath.Split(";")(1) = "True", True, False)
-        Dim row As String() = New [String]() {FileImport, CheckedFile}
+        Dim row As String() = New String() {FileImport, CheckedFile}
         Me.DataGridView1.Rows.Add(row)
 
       Next
