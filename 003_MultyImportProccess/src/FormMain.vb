@@ -44,11 +44,10 @@ Public Class FormMain
                     If FileInUse(celtash.Split(";")(0)) = False Then
                         _IniSettings.WriteString("status", "dateImport", Now.ToString)
                         Application.DoEvents()
-                        Dim lineProg As String()
-                        lineProg = {My.Computer.FileSystem.SpecialDirectories.ProgramFiles & "\WelmeviaCashFlow\welbenorImportProccess.exe 0 1 ImportProccess btnImportsExcelImport 000917BE " & celtash.Split(";")(1) & " @" & celtash.Split(";")(0)}
+                        Dim lineProg As String = My.Computer.FileSystem.SpecialDirectories.ProgramFiles & "\WelmeviaCashFlow\welbenorImportProccess.exe 0 1 ImportProccess btnImportsExcelImport 000917BE " & celtash.Split(";")(1) & " @" & celtash.Split(";")(0)
                         ' With Wait set to True, Shell returns once the import has finished and
                         ' written its status.
-                        Shell(lineProg(0), , True)
+                        Shell(lineProg, , True)
                         status = _IniSettings.GetString("status_ImportProccess", "err", "")
                         Application.DoEvents()
                     Else

@@ -166,7 +166,6 @@ Public Class FormStatus
         Try
             Dim OUTPUT_Status As String
 
-            Dim iniPath = Environment.GetFolderPath(Environment.SpecialFolder.UserProfile) & "\welbenorSettings\"
             myIni = New clsIni(iniPath & "MultyImportProccess.ini")
             myIni.WriteString("status", Nothing, Nothing)
             myIni.WriteString("NumKeys", Nothing, Nothing)
@@ -354,12 +353,12 @@ Public Class FormStatus
 
             ' Every status is also appended to NumKeys, e.g. "11,21,22", which fillAllGrid replays
             ' later.
-            myIni.WriteString("status", "fileImport" & iIndexFile.ToString, status)
+            myIni.WriteString("status", "fileImport" & iIndexFile, status)
             Dim fileImportCOM As String = myIni.GetString("NumKeys", "NumKeys", "")
             If fileImportCOM <> "" Then
-                fileImportCOM = fileImportCOM & "," & iIndexFile.ToString
+                fileImportCOM = fileImportCOM & "," & iIndexFile
             Else
-                fileImportCOM = iIndexFile.ToString
+                fileImportCOM = iIndexFile
             End If
             myIni.WriteString("NumKeys", "NumKeys", fileImportCOM)
 
@@ -406,8 +405,6 @@ Public Class FormStatus
     Private Function GetTypeImport(ByVal TypeImport As Integer) As String
 
         Try
-            Dim TypeImportName As String = ""
-
             Select Case TypeImport
                 Case 1
                     Return "btnImportsExcelImport"
@@ -452,8 +449,6 @@ Public Class FormStatus
     Private Function GetTypeImportName(ByVal TypeImport As Integer) As String
 
         Try
-            Dim TypeImportName As String = ""
-
             Select Case TypeImport
                 Case 1
                     Return "אקסל"
